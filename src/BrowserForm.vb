@@ -217,8 +217,8 @@ Partial Friend NotInheritable Class BrowserForm
         End If
 
         ' The end page is only validated when the lowercased, trimmed text differs from the
-        ' placeholder literal.
-        If Me.PageEndBox.Text.ToLower.Trim <> "Ȱ " Then
+        ' placeholder, lowercased and trimmed alike.
+        If Me.PageEndBox.Text.ToLower.Trim <> "ȱ" Then
             If IsNumeric(Me.PageEndBox.Text) = False Then
                 MsgBox("   ȵǾ ֽϴ.", MsgBoxStyle.OkOnly)
                 Me.PageEndBox.Focus()

@@ -240,4 +240,99 @@ Partial Public Class frmMain
     Public Sub New()
         InitializeComponent()
     End Sub
+
+    ''' <summary>
+    ''' Creates the controls that the code uses: the grid of chosen listing pages, the button that
+    ''' opens the browser window and the status strip.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.cmdKeywordsAdd = New System.Windows.Forms.Button()
+        Me.dgvMain = New System.Windows.Forms.DataGridView()
+        Me.colId = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colName = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colUrlBase = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colPageStart = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colPageEnd = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colIndexPage = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.stsMain = New System.Windows.Forms.StatusStrip()
+        Me.slbMain = New System.Windows.Forms.ToolStripStatusLabel()
+        CType(Me.dgvMain, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.stsMain.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'cmdKeywordsAdd
+        '
+        Me.cmdKeywordsAdd.Location = New System.Drawing.Point(12, 12)
+        Me.cmdKeywordsAdd.Name = "cmdKeywordsAdd"
+        Me.cmdKeywordsAdd.Size = New System.Drawing.Size(100, 30)
+        Me.cmdKeywordsAdd.TabIndex = 0
+        Me.cmdKeywordsAdd.Text = "Add"
+        Me.cmdKeywordsAdd.UseVisualStyleBackColor = True
+        '
+        'dgvMain
+        '
+        Me.dgvMain.AllowUserToAddRows = False
+        Me.dgvMain.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.dgvMain.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colId, Me.colName, Me.colUrlBase, Me.colPageStart, Me.colPageEnd, Me.colIndexPage})
+        Me.dgvMain.Location = New System.Drawing.Point(12, 50)
+        Me.dgvMain.Name = "dgvMain"
+        Me.dgvMain.ReadOnly = True
+        Me.dgvMain.Size = New System.Drawing.Size(776, 366)
+        Me.dgvMain.TabIndex = 1
+        Me.colId.HeaderText = "Id"
+        Me.colId.Name = "colId"
+        Me.colName.HeaderText = "Name"
+        Me.colName.Name = "colName"
+        Me.colUrlBase.HeaderText = "UrlBase"
+        Me.colUrlBase.Name = "colUrlBase"
+        Me.colPageStart.HeaderText = "PageStart"
+        Me.colPageStart.Name = "colPageStart"
+        Me.colPageEnd.HeaderText = "PageEnd"
+        Me.colPageEnd.Name = "colPageEnd"
+        Me.colIndexPage.HeaderText = "IndexPage"
+        Me.colIndexPage.Name = "colIndexPage"
+        '
+        'stsMain
+        '
+        Me.stsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.slbMain})
+        Me.stsMain.Name = "stsMain"
+        Me.slbMain.Name = "slbMain"
+        '
+        'frmMain
+        '
+        Me.ClientSize = New System.Drawing.Size(800, 450)
+        Me.Controls.Add(Me.cmdKeywordsAdd)
+        Me.Controls.Add(Me.dgvMain)
+        Me.Controls.Add(Me.stsMain)
+        Me.Name = "frmMain"
+        CType(Me.dgvMain, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.stsMain.ResumeLayout(False)
+        Me.stsMain.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.Text = LanlezaCore.modGlobal.rn()
+        objBrowserForm = New BrowserForm()
+    End Sub
+
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Me.slbMain.Text = LanlezaCore.modGlobal.gx()
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a listing page in the browser window; an empty CurrentUrl afterwards means
+    ''' the window was closed without a choice.
+    ''' </summary>
+    Private Sub cmdKeywordsAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeywordsAdd.Click
+        objBrowserForm.ShowDialog(Me)
+        ' Mono leaves the forms that a dialog disabled as they are when the dialog ends by hiding.
+        Me.Enabled = True
+
+        If objBrowserForm.CurrentUrl <> String.Empty Then
+            Me.dgvMain.Rows.Add(Me.dgvMain.Rows.Count + 1, LanlezaCore.modGlobal.ro(objBrowserForm.CurrentUrl), objBrowserForm.CurrentUrl, objBrowserForm.PageStart, objBrowserForm.PageEnd, objBrowserForm.MatchCount)
+        End If
+    End Sub
 End Class
