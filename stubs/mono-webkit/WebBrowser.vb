@@ -123,9 +123,11 @@ Public Class Engine
     End Function
 
     ''' <summary>
-    ''' Loads the address and makes it the newest history entry, dropping any forward entries.
+    ''' Loads the address and makes it the newest history entry, dropping any forward entries. Like
+    ''' a browser, it goes by the address in its full form: http://host becomes http://host/.
     ''' </summary>
     Private Sub Go(ByVal url As String)
+        url = New Uri(url).AbsoluteUri
         m_History.RemoveRange(m_Current + 1, m_History.Count - m_Current - 1)
         m_History.Add(url)
         m_Current = m_History.Count - 1

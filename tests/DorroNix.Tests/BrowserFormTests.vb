@@ -6,7 +6,7 @@ Public Class BrowserFormTests
     Public Sub OffersTheAddControlsOnListingPagesOnly()
         Using form As New BrowserForm()
             form.Show()
-            Assert.Equal(gx(), form.MainBrowser.Url.OriginalString)
+            Assert.Equal(gx() & "/", form.MainBrowser.Url.OriginalString)
 
             ' Typed without the scheme, which the go button adds.
             Visit(form, gx().Replace("http://", String.Empty) & "/search/plumbers/2.html")
@@ -33,7 +33,7 @@ Public Class BrowserFormTests
             form.NavForwardButton.PerformClick()
             Assert.Equal(gx() & "/search/plumbers/2.html", form.MainBrowser.Url.OriginalString)
             form.UrlHomeButton.PerformClick()
-            Assert.Equal(gx(), form.MainBrowser.Url.OriginalString)
+            Assert.Equal(gx() & "/", form.MainBrowser.Url.OriginalString)
         End Using
     End Sub
 
