@@ -277,7 +277,6 @@ Partial Public Class frmMain
         Me.dgvMain.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colId, Me.colName, Me.colUrlBase, Me.colPageStart, Me.colPageEnd, Me.colIndexPage})
         Me.dgvMain.Location = New System.Drawing.Point(12, 50)
         Me.dgvMain.Name = "dgvMain"
-        Me.dgvMain.ReadOnly = True
         Me.dgvMain.Size = New System.Drawing.Size(776, 366)
         Me.dgvMain.TabIndex = 1
         Me.colId.HeaderText = "Id"
@@ -328,7 +327,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub cmdKeywordsAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeywordsAdd.Click
         objBrowserForm.ShowDialog(Me)
-        ' Mono leaves the forms that a dialog disabled as they are when the dialog ends by hiding.
+        ' Mono leaves this window disabled when a dialog ends by hiding itself, as the browser window does.
         Me.Enabled = True
 
         If objBrowserForm.CurrentUrl <> String.Empty Then
