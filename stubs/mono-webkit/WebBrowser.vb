@@ -1,11 +1,14 @@
 ' Stand-in for the browser engine that Debian's Mono lacks: Mono's WebBrowser control creates
 ' Mono.WebKit.WebBrowser from this assembly when MONO_BROWSER_ENGINE=webkit is set. It renders
 ' nothing: it downloads each page over HTTP, keeps its text as the document and raises the load
-' events. Every other member returns its default and does nothing.
+' events; an address it can't parse is not loaded, and the page stays as it is. Every other
+' member returns its default and does nothing.
 '
 ' Visual Basic can't implement IWebBrowser directly, because its CreateNewWindow event has a
 ' delegate type with a return value. So New WebBrowser() hands out the transparent proxy of an
-' Engine, and the engine answers the interface's calls by name.
+' Engine, and the engine answers the interface's calls by name. That proxy stands for a plain
+' MarshalByRefObject, not a context-bound type, so that it answers on every thread: Mono's
+' finalizer thread takes a call on a context-bound proxy for a local one, with no body to run.
 Imports System.Net
 Imports System.Reflection
 Imports System.Runtime.Remoting
@@ -26,7 +29,7 @@ Public Class EngineProxyAttribute
     Inherits ProxyAttribute
 
     Public Overrides Function CreateInstance(ByVal serverType As Type) As MarshalByRefObject
-        Return CType(New Engine(serverType).GetTransparentProxy(), MarshalByRefObject)
+        Return CType(New Engine(GetType(MarshalByRefObject)).GetTransparentProxy(), MarshalByRefObject)
     End Function
 End Class
 
@@ -124,10 +127,20 @@ Public Class Engine
 
     ''' <summary>
     ''' Loads the address and makes it the newest history entry, dropping any forward entries. Like
-    ''' a browser, it goes by the address in its full form: http://host becomes http://host/.
+    ''' a browser, it goes by the address in its full form: http://host becomes http://host/, and
+    ''' leaves the page as it is when it can't parse the address. Mono's control lets go of its
+    ''' document before it calls Go, so the page that stays finishes loading again.
     ''' </summary>
     Private Sub Go(ByVal url As String)
-        url = New Uri(url).AbsoluteUri
+        Dim address As Uri = Nothing
+
+        If Not Uri.TryCreate(url, UriKind.Absolute, address) Then
+            If m_Current >= 0 Then
+                Raise("LoadFinished", New LoadFinishedEventArgs(m_History(m_Current)))
+            End If
+            Return
+        End If
+        url = address.AbsoluteUri
         m_History.RemoveRange(m_Current + 1, m_History.Count - m_Current - 1)
         m_History.Add(url)
         m_Current = m_History.Count - 1
