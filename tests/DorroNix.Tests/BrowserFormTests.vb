@@ -11,8 +11,7 @@ Public Class BrowserFormTests
             Assert.Equal(gx() & "/", form.MainBrowser.Url.OriginalString)
 
             ' Typed without the scheme, which the go button adds.
-            Visit(form, gx().Replace("http://", String.Empty) & "/search/plumbers/2.html")
-            Assert.True(Within(10, Function() form.AddButton.Enabled))
+            Choose(form, gx().Replace("http://", String.Empty) & "/search/plumbers/2.html")
             Assert.True(form.NameBox.Visible)
             Assert.Equal("plumbers", form.NameBox.Text)
             Assert.Equal("2", form.PageStartBox.Text)
@@ -66,8 +65,7 @@ Public Class BrowserFormTests
 
         Using form As New BrowserForm()
             form.Show()
-            Visit(form, gx() & "/search/plumbers/2.html")
-            Assert.True(Within(10, Function() form.AddButton.Enabled))
+            Choose(form, gx() & "/search/plumbers/2.html")
             Dim placeholder As String = form.PageEndBox.Text
 
             For Each box As TextBox In {form.PageStartBox, form.PageEndBox}

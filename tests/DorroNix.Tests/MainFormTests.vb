@@ -34,14 +34,6 @@ Public Class MainFormTests
         Return messages
     End Function
 
-    ''' <summary>
-    ''' Goes to the address and waits until the timers have offered the add controls.
-    ''' </summary>
-    Private Shared Sub Choose(ByVal form As BrowserForm, ByVal address As String)
-        Visit(form, address)
-        Assert.True(Within(10, Function() form.AddButton.Enabled))
-    End Sub
-
     <Fact>
     Public Sub StartsWithTitleGridAndSiteAddress()
         Using main As New frmMain()

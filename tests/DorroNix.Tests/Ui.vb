@@ -47,4 +47,12 @@ Friend Module Ui
         form.UrlGoButton.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Goes to the address and waits until the timers have offered the add controls.
+    ''' </summary>
+    Public Sub Choose(ByVal form As BrowserForm, ByVal address As String)
+        Visit(form, address)
+        Assert.True(Within(10, Function() form.AddButton.Enabled))
+    End Sub
+
 End Module
