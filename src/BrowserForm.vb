@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class BrowserForm
     Public PageHtml As String = String.Empty
     ''' <summary>
     ''' Holds the timestamped folder path first, then the full snapshot file path once
-    ''' AddButton_Click finishes.
+    ''' AddButton_Click finishes, or an empty string when the snapshot could not be written.
     ''' </summary>
     Public SaveFolder As String = String.Empty
     Public PageStart As String = String.Empty
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class BrowserForm
     End Sub
 
     ''' <summary>
-    ''' Splits the proxy address on colons; with more than two fields it assumes at least four,
+    ''' Splits the proxy address on colons; from four fields up (fewer navigate plainly) it
     ''' joins fields 2 and 3 with a colon, Base64-encodes them as ASCII and passes the result as the
     ''' extra-headers argument. For example, fields c and d give "c:d", which encodes to "Yzpk".
     ''' </summary>
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class BrowserForm
         Dim szHeader As String
 
         szParts = szProxy.Split(":"c)
-        If szParts.Length > 2 Then
+        If szParts.Length > 3 Then
             szHeader = szParts(2) & ":" & szParts(3)
             szHeader = Convert.ToBase64String(Encoding.ASCII.GetBytes(szHeader))
             szHeader = "" & szHeader & ""
@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class BrowserForm
         If m_szProxyInUseAddress <> String.Empty Then
             Dim szParts() As String = m_szProxyInUseAddress.Split(":"c)
 
-            If szParts.Length > 2 Then
+            If szParts.Length > 3 Then
                 szParts(2) = HttpUtility.UrlEncode(szParts(2))
                 szParts(3) = HttpUtility.UrlEncode(szParts(3))
                 Me.MainBrowser.Navigate("http://" & szParts(2) & ":" & szParts(3) & "" & url.Replace("http://", String.Empty))
@@ -562,9 +562,13 @@ Partial Friend NotInheritable Class BrowserForm
     ''' <summary>
     ''' Sizes the browser to the body's full scroll area, plus the two system metric values, so the
     ''' whole page is laid out. OleDraw then paints the control into a bitmap the size of that area,
-    ''' and the bitmap is saved. Any exception is swallowed, so the file may be missing afterwards.
+    ''' and the bitmap is saved. Any exception is swallowed and empties SaveFolder, as no file was
+    ''' written. Either way the bitmap is released and the browser goes back to its place and size.
     ''' </summary>
     Private Sub SavePageImage(ByVal fileName As String)
+        Dim browserBounds As System.Drawing.Rectangle = Me.MainBrowser.Bounds
+        Dim capBitmap As System.Drawing.Bitmap = Nothing
+        Dim g As Drawing.Graphics = Nothing
 
         Try
             Dim dimensions(3) As Integer
@@ -583,8 +587,8 @@ Partial Friend NotInheritable Class BrowserForm
             Me.MainBrowser.Height = Me.MainBrowser.Document.Body.ScrollRectangle.Height + scrollHeight
             Dim m_rect As New System.Drawing.Rectangle(0, 0, Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height)
 
-            Dim capBitmap As New System.Drawing.Bitmap(Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
-            Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(capBitmap)
+            capBitmap = New System.Drawing.Bitmap(Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+            g = Drawing.Graphics.FromImage(capBitmap)
             Dim wbHdc As IntPtr = g.GetHdc()
             ' GetIUnknownForObject adds a reference, which the Release call below balances.
             Dim p_iocDispatch As IntPtr = System.Runtime.InteropServices.Marshal.GetIUnknownForObject(Me.MainBrowser.ActiveXInstance)
@@ -599,7 +603,12 @@ Partial Friend NotInheritable Class BrowserForm
 
             capBitmap.Save(fileName)
         Catch ex As Exception
-
+            Me.SaveFolder = String.Empty
+        Finally
+            ' Disposing the Graphics also hands back a device context still taken from it.
+            If g IsNot Nothing Then g.Dispose()
+            If capBitmap IsNot Nothing Then capBitmap.Dispose()
+            Me.MainBrowser.Bounds = browserBounds
         End Try
 
     End Sub

@@ -39,18 +39,21 @@ Public Class BrowserFormTests
     End Sub
 
     <Fact>
-    Public Sub TitleShowsThePrimaryProxyUnderThePrimaryOption()
+    Public Sub TitleShowsThePrimaryProxyAndAProxyUserWithoutPasswordOpensHome()
         m_eProxyOption = EProxyOption.Primary
         m_szPrimaryProxyAddress = "localhost:3128:user:secret"
+        m_szProxyInUseAddress = "localhost:3128:user"
         Try
             Using form As New BrowserForm()
                 form.Show()
                 Assert.Contains(rn(), form.Text)
                 Assert.Contains("localhost:3128)", form.Text)
+                Assert.Equal(gx() & "/", form.MainBrowser.Url.OriginalString)
             End Using
         Finally
             m_eProxyOption = EProxyOption.NoProxy
             m_szPrimaryProxyAddress = String.Empty
+            m_szProxyInUseAddress = String.Empty
         End Try
     End Sub
 
