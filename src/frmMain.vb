@@ -7,9 +7,9 @@ Partial Public Class frmMain
         Try
             ' The disposing flag is False when the runtime finalizer calls this, and then no other
             ' managed object may be touched, so the container is released only on an explicit
-            ' Dispose; ls stays Nothing when no component ever needed a container.
-            If disposing AndAlso ls IsNot Nothing Then
-                ls.Dispose()
+            ' Dispose; components stays Nothing when no component ever needed a container.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
             End If
         Finally
             ' Sitting in Finally means the base Form still frees its window handle and event hooks
@@ -21,7 +21,7 @@ Partial Public Class frmMain
     ''' Owns the non-visual components added through the designer, so disposing it in Dispose
     ''' releases all of them together.
     ''' </summary>
-    Private ls As System.ComponentModel.IContainer
+    Private components As System.ComponentModel.IContainer
     Friend WithEvents txtDisplay As System.Windows.Forms.TextBox
     Friend WithEvents cmdStart As System.Windows.Forms.Button
     Friend WithEvents stsMain As System.Windows.Forms.StatusStrip
@@ -234,7 +234,7 @@ Partial Public Class frmMain
     Private Declare Function InternetSetOption Lib "wininet.dll" Alias "InternetSetOptionA" (ByVal hInternet As IntPtr, ByVal dwOption As Integer, ByVal lpBuffer As IntPtr, ByVal dwBufferLength As Integer) As Boolean
 
     ''' <summary>
-    ''' InitializeComponent has to run first, because it creates every WithEvents control and the ls
+    ''' InitializeComponent has to run first, because it creates every WithEvents control and the components
     ''' container; any code added after it can then safely reach those fields.
     ''' </summary>
     Public Sub New()
