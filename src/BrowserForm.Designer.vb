@@ -45,7 +45,7 @@ Partial Class BrowserForm
         Me.NameLabel = New System.Windows.Forms.Label
         Me.NavForwardButton = New System.Windows.Forms.Button
         Me.NavBackButton = New System.Windows.Forms.Button
-        Me.ExtraButton = New System.Windows.Forms.Button
+        Me.RefreshButton = New System.Windows.Forms.Button
         Me.tmrReadyAnimation = New System.Windows.Forms.Timer(Me.components)
         Me.BrowserToolGroup = New System.Windows.Forms.GroupBox
         Me.UrlHomeButton = New System.Windows.Forms.Button
@@ -252,13 +252,13 @@ Partial Class BrowserForm
         '
         'Button1
         '
-        Me.ExtraButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ExtraButton.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
-        Me.ExtraButton.Location = New System.Drawing.Point(836, 15)
-        Me.ExtraButton.Name = "Button1"
-        Me.ExtraButton.Size = New System.Drawing.Size(56, 28)
-        Me.ExtraButton.TabIndex = 72
-        Me.ExtraButton.UseVisualStyleBackColor = True
+        Me.RefreshButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RefreshButton.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
+        Me.RefreshButton.Location = New System.Drawing.Point(836, 15)
+        Me.RefreshButton.Name = "Button1"
+        Me.RefreshButton.Size = New System.Drawing.Size(56, 28)
+        Me.RefreshButton.TabIndex = 72
+        Me.RefreshButton.UseVisualStyleBackColor = True
         '
         'tmrReadyAnimation
         '
@@ -271,7 +271,7 @@ Partial Class BrowserForm
         Me.BrowserToolGroup.Controls.Add(Me.NavigateAddressBox)
         Me.BrowserToolGroup.Controls.Add(Me.HintLabel)
         Me.BrowserToolGroup.Controls.Add(Me.NavForwardButton)
-        Me.BrowserToolGroup.Controls.Add(Me.ExtraButton)
+        Me.BrowserToolGroup.Controls.Add(Me.RefreshButton)
         Me.BrowserToolGroup.Controls.Add(Me.NavBackButton)
         Me.BrowserToolGroup.Location = New System.Drawing.Point(5, 82)
         Me.BrowserToolGroup.Name = "gpBrowserTool"
@@ -373,7 +373,7 @@ Partial Class BrowserForm
     Friend WithEvents PageStartCheck As System.Windows.Forms.CheckBox
     Friend WithEvents chkPageEnd As System.Windows.Forms.CheckBox
     Friend WithEvents tmrReadyAnimation As System.Windows.Forms.Timer
-    Friend WithEvents ExtraButton As System.Windows.Forms.Button
+    Friend WithEvents RefreshButton As System.Windows.Forms.Button
     Friend WithEvents NavForwardButton As System.Windows.Forms.Button
     Friend WithEvents NavBackButton As System.Windows.Forms.Button
     Friend WithEvents BrowserToolGroup As System.Windows.Forms.GroupBox

@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class BrowserForm
     Private Sub OnActivexEvent(ByVal sender As Object, ByRef arg1 As Object, ByRef arg2 As Object, ByRef arg3 As Object, ByRef bCancel As Boolean)
     End Sub
 
-    Private Sub ExtraButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtraButton.Click
+    Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         Me.MainBrowser.Refresh()
     End Sub
 
