@@ -71,11 +71,10 @@ Partial Friend NotInheritable Class BrowserForm
     ''' extra-headers argument. For example, fields c and d give "c:d", which encodes to "Yzpk".
     ''' </summary>
     Private Sub NavigateWithProxyHeader(ByVal url As String)
-        Dim szProxy As String = m_szProxyInUseAddress
         Dim szParts() As String
         Dim szHeader As String
 
-        szParts = szProxy.Split(":"c)
+        szParts = m_szProxyInUseAddress.Split(":"c)
         If szParts.Length > 3 Then
             szHeader = szParts(2) & ":" & szParts(3)
             szHeader = Convert.ToBase64String(Encoding.ASCII.GetBytes(szHeader))
@@ -120,13 +119,13 @@ Partial Friend NotInheritable Class BrowserForm
 
             Case EProxyOption.Secondary
                 If m_szProxyInUseAddress.IndexOf(":") > 0 Then
-                    Dim szParts() As String = m_szProxyInUseAddress.Split(CChar(":"))
+                    Dim szParts() As String = m_szProxyInUseAddress.Split(":"c)
                     Me.Text = "ȭ - " & rn() & " (ֻ࿡ ã Ͻ IP - " & szParts(0) & ":" & szParts(1) & ")"
                 End If
 
             Case EProxyOption.Primary
                 If m_szPrimaryProxyAddress.IndexOf(":") > 0 Then
-                    Dim szParts() As String = m_szPrimaryProxyAddress.Split(CChar(":"))
+                    Dim szParts() As String = m_szPrimaryProxyAddress.Split(":"c)
                     Me.Text = "ȭ - " & rn() & " ( ϴ  IP - " & szParts(0) & ":" & szParts(1) & ")"
                 End If
         End Select
@@ -148,8 +147,6 @@ Partial Friend NotInheritable Class BrowserForm
     ''' address box. DoEvents at the end repaints at once.
     ''' </summary>
     Private Sub ShowAddControls(ByVal bShow As Boolean)
-        Dim ord As String = String.Empty
-
         Me.AdviseLabel.Visible = Not bShow
         Me.NameLabel.Visible = bShow
         Me.NameBox.Visible = bShow
@@ -571,8 +568,6 @@ Partial Friend NotInheritable Class BrowserForm
         Dim g As Drawing.Graphics = Nothing
 
         Try
-            Dim dimensions(3) As Integer
-
             If IO.File.Exists(fileName) = True Then
                 IO.File.Delete(fileName)
             End If
