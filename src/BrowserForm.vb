@@ -580,16 +580,16 @@ Partial Friend NotInheritable Class BrowserForm
 
             Me.MainBrowser.Width = Me.MainBrowser.Document.Body.ScrollRectangle.Width + scrollWidth
             Me.MainBrowser.Height = Me.MainBrowser.Document.Body.ScrollRectangle.Height + scrollHeight
-            Dim m_rect As New System.Drawing.Rectangle(0, 0, Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height)
+            Dim pageRect As New System.Drawing.Rectangle(0, 0, Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height)
 
             capBitmap = New System.Drawing.Bitmap(Me.MainBrowser.Document.Body.ScrollRectangle.Width, Me.MainBrowser.Document.Body.ScrollRectangle.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             g = Drawing.Graphics.FromImage(capBitmap)
             Dim wbHdc As IntPtr = g.GetHdc()
             ' GetIUnknownForObject adds a reference, which the Release call below balances.
-            Dim p_iocDispatch As IntPtr = System.Runtime.InteropServices.Marshal.GetIUnknownForObject(Me.MainBrowser.ActiveXInstance)
+            Dim browserUnknown As IntPtr = System.Runtime.InteropServices.Marshal.GetIUnknownForObject(Me.MainBrowser.ActiveXInstance)
 
-            OleDraw(p_iocDispatch, 1, CInt(wbHdc), m_rect)
-            System.Runtime.InteropServices.Marshal.Release(p_iocDispatch)
+            OleDraw(browserUnknown, 1, CInt(wbHdc), pageRect)
+            System.Runtime.InteropServices.Marshal.Release(browserUnknown)
 
             ' The HDC must go back to the Graphics before it is disposed and the bitmap saved, so
             ' the drawing lands in the bitmap.
